@@ -99,6 +99,7 @@ System.EventArgs) Handles MyBase.Load
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             gomode = "single"
             multifiles = OpenFileDialog1.FileNames
+            sFolder = Nothing
         End If
         ' The button is enabled even on cancel. goButton then reports no file, because gomode
         ' stays empty.
@@ -185,7 +186,7 @@ System.EventArgs) Handles MyBase.Load
         Dim tsFound, tempoFound As Boolean
         Dim myTempo As Integer = 500000
         Dim myNum As Integer = 4
-        Dim myDenom As Integer = 4
+        Dim myDenom As Integer = 2
 
         Dim seq As MidiSequence
 
@@ -227,27 +228,25 @@ System.EventArgs) Handles MyBase.Load
         ' Pads two-digit tempos so names sort: 96 becomes "096".
         If t2 < 100 Then tmp = "0" & t2
 
-        ' sFolder is set once from the first file's folder and kept for later files and runs.
+        ' sFolder is set from the first file's folder, anew for each set of opened files.
         If sFolder Is Nothing Then
-            sFolder = fil.Substring(0, fil.LastIndexOf("\"))
+            sFolder = fil.Substring(0, fil.LastIndexOf(Path.DirectorySeparatorChar))
         End If
 
         If saveFolder = "" Then
             saveFolder = sFolder
         End If
 
-        ' If fil does not contain sFolder, the path is unchanged and the copy lands beside the
-        ' original.
         outFile = fil.Replace(sFolder, saveFolder)
-        tmp3 = outFile.Substring(0, outFile.LastIndexOf("\") + 1)
+        tmp3 = outFile.Substring(0, outFile.LastIndexOf(Path.DirectorySeparatorChar) + 1)
 
         ' The denominator is treated as a power-of-two exponent: 3/4 is stored as 3 and 2, giving
-        ' "3-4 120 name.sty".
-        outFile = tmp3 & myNum & "-" & Math.Pow(2, myDenom) & " " & tmp & " " & outFile.Substring(outFile.LastIndexOf("\") + 1)
+        ' "3-4 120 name.sty". Without a time signature, myDenom's default 2 gives 4/4.
+        outFile = tmp3 & myNum & "-" & Math.Pow(2, myDenom) & " " & tmp & " " & outFile.Substring(outFile.LastIndexOf(Path.DirectorySeparatorChar) + 1)
 
         ' A save folder ending in "\", such as a drive root, would otherwise produce a doubled
         ' separator.
-        outFile = outFile.Replace("\\", "\")
+        outFile = outFile.Replace(Path.DirectorySeparatorChar & Path.DirectorySeparatorChar, Path.DirectorySeparatorChar)
 
         Dim outF As FileInfo = New FileInfo(outFile)
         ' CopyTo without overwrite fails on an existing target, so that target is removed first.
