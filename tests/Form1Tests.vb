@@ -45,9 +45,13 @@ Public Class Form1Tests
         GetType(Form1).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, args)
     End Sub
 
-    Private Shared Sub SetField(ByVal form As Form1, ByVal name As String, ByVal value As Object)
-        GetType(Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, value)
-    End Sub
+    ' The save folder that Select Save Folder would give: made, and set on form.
+    Private Function SaveFolder(ByVal form As Form1) As String
+        Dim out As String = Path.Combine(work, "out")
+        Directory.CreateDirectory(out)
+        GetType(Form1).GetField("saveFolder", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, out)
+        Return out
+    End Function
 
     ' The captions of the modal windows that action opens, each closed as it appears.
     Private Shared Function ModalCaptions(ByVal form As Form1, ByVal action As Action) As List(Of String)
@@ -95,10 +99,9 @@ Public Class Form1Tests
     Public Sub ChosenStyleIsCopiedUnderItsTimeAndTempo()
         Dim form As Form1 = Started()
         Dim file As String = Style(Path.Combine(work, "in"), "name.sty", ThreeFour96)
-        SetField(form, "saveFolder", Path.Combine(work, "out"))
-        Directory.CreateDirectory(Path.Combine(work, "out"))
+        Dim out As String = SaveFolder(form)
         Run(form, "runsingle", file)
-        Assert.IsTrue(IO.File.Exists(Path.Combine(work, "out", "3-4 096 name.sty")))
+        Assert.IsTrue(IO.File.Exists(Path.Combine(out, "3-4 096 name.sty")))
         Assert.IsTrue(IO.File.Exists(file))
     End Sub
 
@@ -119,10 +122,9 @@ Public Class Form1Tests
         Dim txt As String = Path.Combine(folder, "c.txt")
         IO.File.WriteAllText(txt, "text")
         Member(form, "CheckBox1").Checked = False
-        Directory.CreateDirectory(Path.Combine(work, "out"))
-        SetField(form, "saveFolder", Path.Combine(work, "out"))
+        Dim out As String = SaveFolder(form)
         Run(form, "runfolder", folder)
-        Assert.AreEqual({"3-4 096 a.sty", "3-4 096 b.PRS"}, Directory.GetFiles(Path.Combine(work, "out")).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray())
+        Assert.AreEqual({"3-4 096 a.sty", "3-4 096 b.PRS"}, Directory.GetFiles(out).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray())
         Assert.AreEqual({txt}, Directory.GetFiles(folder))
     End Sub
 
