@@ -56,8 +56,9 @@ System.EventArgs) Handles MyBase.Load
             System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & _
             "\MusicFinderFileManagerData.ini"
         Dim tmpFile As FileInfo = New FileInfo(tmpFileName)
-        ' A settings file found at the older location is moved to userFileName before it is read.
-        If tmpFile.Exists Then
+        ' A settings file found at the older location is moved to userFileName before it is read,
+        ' unless a current one is already there.
+        If tmpFile.Exists And Not File.Exists(userFileName) Then
             tmpFile.MoveTo(userFileName)
         End If
         If userFile.Exists Then
@@ -110,8 +111,9 @@ System.EventArgs) Handles MyBase.Load
         gomode = ""
         subdirs = False
 
-        FolderBrowserDialog1.ShowDialog()
+        Dim chosen As DialogResult = FolderBrowserDialog1.ShowDialog()
         FolderBrowserDialog1.ShowNewFolderButton = False
+        If chosen <> DialogResult.OK Then Return
         sFolder = FolderBrowserDialog1.SelectedPath
         If sFolder <> "" Then
             gomode = "folder"
@@ -121,8 +123,9 @@ System.EventArgs) Handles MyBase.Load
     End Sub
 
     Private Sub goButton(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        FolderBrowserDialog1.ShowDialog()
+        Dim chosen As DialogResult = FolderBrowserDialog1.ShowDialog()
         FolderBrowserDialog1.ShowNewFolderButton = True
+        If chosen <> DialogResult.OK Then Return
         saveFolder = FolderBrowserDialog1.SelectedPath
         If gomode = "single" Then
             Dim f As String
@@ -175,7 +178,8 @@ System.EventArgs) Handles MyBase.Load
                     listfiles(sfolder & s(f1).Substring(s(f1).LastIndexOf("\")))
                 Next
             End If
-        Catch
+        Catch ex As Exception
+            MessageBox.Show("Folder " & sfolder & " could not be read." & vbCrLf & ex.Message, "Folder error")
         End Try
     End Sub
 

@@ -45,26 +45,25 @@ Public Class Form1Tests
         GetType(Form1).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, args)
     End Sub
 
-    ' The save folder that Select Save Folder would give: made, and set on form.
-    Private Function SaveFolder(ByVal form As Form1) As String
-        Dim out As String = Path.Combine(work, "out")
-        Directory.CreateDirectory(out)
-        GetType(Form1).GetField("saveFolder", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, out)
-        Return out
-    End Function
-
-    ' The captions of the modal windows that action opens, each closed as it appears.
-    Private Shared Function ModalCaptions(ByVal form As Form1, ByVal action As Action) As List(Of String)
+    ' Clicks form's named menu item or button. Each modal window that opens is answered with its
+    ' button press, or closed when it has none. Returns their captions.
+    Private Shared Function Clicked(ByVal form As Form1, ByVal name As String, ByVal press As String) As List(Of String)
         Dim seen As New List(Of String)
         Dim closer As New Timer With {.Interval = 300}
         AddHandler closer.Tick, Sub()
                                     For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If open IsNot form Then seen.Add(open.Text) : open.Close()
+                                        If open Is form Then Continue For
+                                        seen.Add(open.Text)
+                                        Dim answer As Button = open.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = press)
+                                        If answer Is Nothing Then open.Close() Else answer.PerformClick()
                                     Next
                                 End Sub
         closer.Start()
-        action()
-        closer.Dispose()
+        Try
+            Member(form, name).PerformClick()
+        Finally
+            closer.Dispose()
+        End Try
         Return seen
     End Function
 
@@ -96,13 +95,23 @@ Public Class Form1Tests
     End Sub
 
     <Test>
-    Public Sub ChosenStyleIsCopiedUnderItsTimeAndTempo()
+    Public Sub ChosenStylesAreCopiedUnderTheirTimeAndTempo()
         Dim form As Form1 = Started()
         Dim file As String = Style(Path.Combine(work, "in"), "name.sty", ThreeFour96)
-        Dim out As String = SaveFolder(form)
-        Run(form, "runsingle", file)
+        Dim out As String = Directory.CreateDirectory(Path.Combine(work, "out")).FullName
+        Member(form, "OpenFileDialog1").FileName = file
+        Clicked(form, "OpenFileToolStripMenuItem", "Open")
+        Member(form, "FolderBrowserDialog1").SelectedPath = out
+        Clicked(form, "Button2", "OK")
         Assert.IsTrue(IO.File.Exists(Path.Combine(out, "3-4 096 name.sty")))
         Assert.IsTrue(IO.File.Exists(file))
+        ' A file from another folder: the save folder dialog cancelled, then answered.
+        Member(form, "OpenFileDialog1").FileName = Style(Path.Combine(work, "more"), "other.sty", ThreeFour96)
+        Clicked(form, "OpenFileToolStripMenuItem", "Open")
+        Clicked(form, "Button2", "Cancel")
+        Assert.IsFalse(IO.File.Exists(Path.Combine(out, "3-4 096 other.sty")))
+        Clicked(form, "Button2", "OK")
+        Assert.IsTrue(IO.File.Exists(Path.Combine(out, "3-4 096 other.sty")))
     End Sub
 
     <Test>
@@ -122,10 +131,18 @@ Public Class Form1Tests
         Dim txt As String = Path.Combine(folder, "c.txt")
         IO.File.WriteAllText(txt, "text")
         Member(form, "CheckBox1").Checked = False
-        Dim out As String = SaveFolder(form)
-        Run(form, "runfolder", folder)
-        Assert.AreEqual({"3-4 096 a.sty", "3-4 096 b.PRS"}, Directory.GetFiles(out).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray())
+        Dim out As String = Directory.CreateDirectory(Path.Combine(work, "out")).FullName
+        Member(form, "FolderBrowserDialog1").SelectedPath = folder
+        Clicked(form, "OpenFolderToolStripMenuItem", "OK")
+        Member(form, "FolderBrowserDialog1").SelectedPath = out
+        Clicked(form, "Button2", "OK")
+        Dim names = Function() Directory.GetFiles(out).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray()
+        Assert.AreEqual({"3-4 096 a.sty", "3-4 096 b.PRS"}, names())
         Assert.AreEqual({txt}, Directory.GetFiles(folder))
+        ' Open Folder cancelled: the save folder, still in the dialog, is not taken in its place.
+        Clicked(form, "OpenFolderToolStripMenuItem", "Cancel")
+        Assert.AreEqual("Error", Clicked(form, "Button2", "OK").Last())
+        Assert.AreEqual({"3-4 096 a.sty", "3-4 096 b.PRS"}, names())
     End Sub
 
     <Test>
@@ -135,8 +152,9 @@ Public Class Form1Tests
         Style(folder, "good.sty", ThreeFour96)
         Dim bad As String = Path.Combine(folder, "bad.sty")
         IO.File.WriteAllText(bad, "not a MIDI file")
-        Dim captions As List(Of String) = ModalCaptions(form, Sub() Run(form, "runfolder", folder))
-        Assert.AreEqual({"File error"}, captions)
+        Member(form, "FolderBrowserDialog1").SelectedPath = folder
+        Clicked(form, "OpenFolderToolStripMenuItem", "OK")
+        Assert.AreEqual({"Browse For Folder", "File error"}, Clicked(form, "Button2", "OK"))
         Assert.IsTrue(IO.File.Exists(Path.Combine(folder, "3-4 096 good.sty")))
         Assert.IsFalse(IO.File.Exists(Path.Combine(folder, "4-4 120 bad.sty")))
         Assert.AreEqual("not a MIDI file", IO.File.ReadAllText(bad))
@@ -145,8 +163,8 @@ Public Class Form1Tests
     <Test>
     Public Sub SaveFolderWithNothingOpenedSaysNoFileSelected()
         Dim form As Form1 = Started()
-        Dim captions As List(Of String) = ModalCaptions(form, Sub() Member(form, "Button2").PerformClick())
-        Assert.AreEqual("Error", captions.Last())
+        Member(form, "FolderBrowserDialog1").SelectedPath = work
+        Assert.AreEqual("Error", Clicked(form, "Button2", "OK").Last())
     End Sub
 
     <Test>
@@ -168,6 +186,9 @@ Public Class Form1Tests
         Assert.IsFalse(IO.File.Exists(older))
         Assert.AreEqual("2", IO.File.ReadAllText(Path.Combine(settings, "selverix", "StyleTimeAndTempoInNameUI.ini")))
         Assert.Greater(form.Width, normal)
+        ' An older file beside the current one: the program starts at the current step.
+        IO.File.WriteAllText(older, "0")
+        Assert.AreEqual(form.Width, Started().Width)
     End Sub
 
     <Test>
