@@ -67,6 +67,12 @@ Public Class Form1Tests
         Return seen
     End Function
 
+    ' Clicks form's named menu item or button and answers its folder dialog with folder.
+    Private Shared Function ChoseFolder(ByVal form As Form1, ByVal name As String, ByVal folder As String) As List(Of String)
+        Member(form, "FolderBrowserDialog1").SelectedPath = folder
+        Return Clicked(form, name, "OK")
+    End Function
+
     ' A format 0 style: one track with the given events and an end of track, then a CASM chunk.
     Private Function Style(ByVal folder As String, ByVal name As String, ByVal ParamArray events() As Byte) As String
         Dim data As New List(Of Byte)(Text.Encoding.ASCII.GetBytes("MThd"))
@@ -101,8 +107,7 @@ Public Class Form1Tests
         Dim out As String = Directory.CreateDirectory(Path.Combine(work, "out")).FullName
         Member(form, "OpenFileDialog1").FileName = file
         Clicked(form, "OpenFileToolStripMenuItem", "Open")
-        Member(form, "FolderBrowserDialog1").SelectedPath = out
-        Clicked(form, "Button2", "OK")
+        ChoseFolder(form, "Button2", out)
         Assert.IsTrue(IO.File.Exists(Path.Combine(out, "3-4 096 name.sty")))
         Assert.IsTrue(IO.File.Exists(file))
         ' A file from another folder: the save folder dialog cancelled, then answered.
@@ -132,10 +137,8 @@ Public Class Form1Tests
         IO.File.WriteAllText(txt, "text")
         Member(form, "CheckBox1").Checked = False
         Dim out As String = Directory.CreateDirectory(Path.Combine(work, "out")).FullName
-        Member(form, "FolderBrowserDialog1").SelectedPath = folder
-        Clicked(form, "OpenFolderToolStripMenuItem", "OK")
-        Member(form, "FolderBrowserDialog1").SelectedPath = out
-        Clicked(form, "Button2", "OK")
+        ChoseFolder(form, "OpenFolderToolStripMenuItem", folder)
+        ChoseFolder(form, "Button2", out)
         Dim names = Function() Directory.GetFiles(out).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n).ToArray()
         Assert.AreEqual({"3-4 096 a.sty", "3-4 096 b.PRS"}, names())
         Assert.AreEqual({txt}, Directory.GetFiles(folder))
@@ -152,8 +155,7 @@ Public Class Form1Tests
         Style(folder, "good.sty", ThreeFour96)
         Dim bad As String = Path.Combine(folder, "bad.sty")
         IO.File.WriteAllText(bad, "not a MIDI file")
-        Member(form, "FolderBrowserDialog1").SelectedPath = folder
-        Clicked(form, "OpenFolderToolStripMenuItem", "OK")
+        ChoseFolder(form, "OpenFolderToolStripMenuItem", folder)
         Assert.AreEqual({"Browse For Folder", "File error"}, Clicked(form, "Button2", "OK"))
         Assert.IsTrue(IO.File.Exists(Path.Combine(folder, "3-4 096 good.sty")))
         Assert.IsFalse(IO.File.Exists(Path.Combine(folder, "4-4 120 bad.sty")))
@@ -163,8 +165,7 @@ Public Class Form1Tests
     <Test>
     Public Sub SaveFolderWithNothingOpenedSaysNoFileSelected()
         Dim form As Form1 = Started()
-        Member(form, "FolderBrowserDialog1").SelectedPath = work
-        Assert.AreEqual("Error", Clicked(form, "Button2", "OK").Last())
+        Assert.AreEqual("Error", ChoseFolder(form, "Button2", work).Last())
     End Sub
 
     <Test>
