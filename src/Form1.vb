@@ -70,7 +70,7 @@ System.EventArgs) Handles MyBase.Load
             Do While OpenFile.Peek <> -1
                 l = OpenFile.ReadLine
                 sze = CInt(l)
-                f = CSng(Math.Pow(CDbl(step_f), sze))
+                f = CSng(Math.Pow(step_f, sze))
             Loop
             OpenFile.Close()
             mainScale(f, sze)
@@ -259,10 +259,9 @@ System.EventArgs) Handles MyBase.Load
         Dim inF As FileInfo = New FileInfo(fil)
         inF.CopyTo(outFile)
 
-        Dim deleting As FileInfo = New FileInfo(fil)
         ' The original is deleted only after the copy succeeded, and only when the keep box is
         ' unchecked.
-        If Not CheckBox1.Checked Then deleting.Delete()
+        If Not CheckBox1.Checked Then inF.Delete()
 
     End Sub
 
@@ -346,12 +345,7 @@ System.EventArgs) Handles MyBase.Load
         ' 460 and a current width of 528, f = 1 gives s ≈ 0.871.
         Dim s As Single = f * me_width / Me.Width
 
-        Dim si As SizeF
-        si = New SizeF()
-        si.Width = s
-        si.Height = s
-
-        Me.Scale(si)
+        Me.Scale(New SizeF(s, s))
         ScaleUI(s)
     End Sub
 
