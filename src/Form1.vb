@@ -75,11 +75,11 @@ System.EventArgs) Handles MyBase.Load
             OpenFile.Close()
             mainScale(f, sze)
         End If
-        Dim copyrigatt() As Object = Assembly.GetExecutingAssembly.GetCustomAttributes(GetType(AssemblyCopyrightAttribute), False)
-        If copyrigatt.Length = 0 Then
+        Dim copyrightAttributes() As Object = Assembly.GetExecutingAssembly.GetCustomAttributes(GetType(AssemblyCopyrightAttribute), False)
+        If copyrightAttributes.Length = 0 Then
             copyright = "© Peter Holm"
         Else
-            copyright = CType(copyrigatt(0), AssemblyCopyrightAttribute).Copyright
+            copyright = CType(copyrightAttributes(0), AssemblyCopyrightAttribute).Copyright
         End If
         Label1.Text = "1. Select a single style file; more style files or a folder containing style files." & vbCrLf & _
             "2. Press the 'Select Save Folder'-button. Renamed style goes automatically here!" & vbCrLf & vbCrLf & _
@@ -185,8 +185,8 @@ System.EventArgs) Handles MyBase.Load
 
     Private Sub insertTandT(ByVal fil As String)
 
-        Dim tmp As String
-        Dim t1, t2 As Integer
+        Dim bpmText As String
+        Dim t1, bpm As Integer
         Dim tsFound, tempoFound As Boolean
         Dim myTempo As Integer = 500000
         Dim myNum As Integer = 4
@@ -194,7 +194,7 @@ System.EventArgs) Handles MyBase.Load
 
         Dim seq As MidiSequence
 
-        Dim outFile, tmp3 As String
+        Dim outFile, outFolder As String
 
         Try 'to read the file as a midi sequence
             seq = MidiSequence.Import(fil)
@@ -227,10 +227,10 @@ System.EventArgs) Handles MyBase.Load
         Next t1
 
         ' Tempo is in microseconds per quarter note: 60000000 / 500000 = 120 BPM.
-        t2 = CInt(60000000 / myTempo)
-        tmp = CStr(t2)
+        bpm = CInt(60000000 / myTempo)
+        bpmText = CStr(bpm)
         ' Pads two-digit tempos so names sort: 96 becomes "096".
-        If t2 < 100 Then tmp = "0" & t2
+        If bpm < 100 Then bpmText = "0" & bpm
 
         ' sFolder is set from the first file's folder, anew for each set of opened files.
         If sFolder Is Nothing Then
@@ -242,11 +242,11 @@ System.EventArgs) Handles MyBase.Load
         End If
 
         outFile = fil.Replace(sFolder, saveFolder)
-        tmp3 = outFile.Substring(0, outFile.LastIndexOf(Path.DirectorySeparatorChar) + 1)
+        outFolder = outFile.Substring(0, outFile.LastIndexOf(Path.DirectorySeparatorChar) + 1)
 
         ' The denominator is treated as a power-of-two exponent: 3/4 is stored as 3 and 2, giving
         ' "3-4 120 name.sty". Without a time signature, myDenom's default 2 gives 4/4.
-        outFile = tmp3 & myNum & "-" & Math.Pow(2, myDenom) & " " & tmp & " " & outFile.Substring(outFile.LastIndexOf(Path.DirectorySeparatorChar) + 1)
+        outFile = outFolder & myNum & "-" & Math.Pow(2, myDenom) & " " & bpmText & " " & outFile.Substring(outFile.LastIndexOf(Path.DirectorySeparatorChar) + 1)
 
         ' A save folder ending in "\", such as a drive root, would otherwise produce a doubled
         ' separator.
@@ -357,12 +357,12 @@ System.EventArgs) Handles MyBase.Load
         Dim c As Control
 
         For Each c In Me.Controls
-            Dim t1 As String = c.Font.Name
-            Dim t2 As Single = c.Font.Size
+            Dim fontName As String = c.Font.Name
+            Dim fontSize As Single = c.Font.Size
             If c.Font.Bold Then
-                c.Font = New Font(t1, f * t2, FontStyle.Bold)
+                c.Font = New Font(fontName, f * fontSize, FontStyle.Bold)
             Else
-                c.Font = New Font(t1, f * t2)
+                c.Font = New Font(fontName, f * fontSize)
             End If
 
         Next
