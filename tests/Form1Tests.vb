@@ -1,5 +1,5 @@
 ''' <summary>
-''' Runs the jobs through the real Form1, shown so that its Load runs. Its private members are
+''' Drives the real Form1, shown so that its Load runs. Its private members are
 ''' reached by reflection, so that the form's code stays as written.
 ''' </summary>
 <TestFixture>
